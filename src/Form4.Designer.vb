@@ -229,6 +229,7 @@ Partial Class Form4
         '
         Me.SerialPort1.Handshake = System.IO.Ports.Handshake.XOnXOff
         Me.SerialPort1.StopBits = System.IO.Ports.StopBits.Two
+        Me.SerialPort1.ReadTimeout = 2000
         '
         'Timer1
         '

@@ -58,8 +58,8 @@ Public Class Form4
                 Setspeed = "19200"
         End Select
 
-        ' Handshake (XOn/XOff) and two stop bits come from the designer; only port name and speed
-        ' are set here. Setspeed is a string and is converted to Integer on assignment.
+        ' Handshake (XOn/XOff), two stop bits and the read timeout come from the designer; only port
+        ' name and speed are set here. Setspeed is a string and is converted to Integer on assignment.
         SerialPort1.PortName = SetComPort
         SerialPort1.BaudRate = Setspeed
 
@@ -122,8 +122,8 @@ Public Class Form4
                     Data0 = "j"
             End Select
             SerialPort1.Write("TB" & Data0 & vbCr & vbLf)
-            ' ReadTo waits for CR LF. ReadTimeout is never set, so it keeps its default and waits
-            ' with no limit if the receiver does not answer.
+            ' ReadTo waits for CR LF, at most ReadTimeout (2 s, from the designer). A receiver that
+            ' does not answer leaves Err set, and the check at the top of the next pass ends the load.
             RecvData = SerialPort1.ReadTo(vbCr + vbLf)
             ' Characters 4 to 11 of the reply are shown after the letter, e.g. "A : " followed by
             ' those eight characters.

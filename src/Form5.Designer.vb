@@ -198,6 +198,7 @@ Partial Class Form5
         '
         Me.SerialPort1.Handshake = System.IO.Ports.Handshake.XOnXOff
         Me.SerialPort1.StopBits = System.IO.Ports.StopBits.Two
+        Me.SerialPort1.ReadTimeout = 2000
         '
         'Button2
         '

@@ -141,6 +141,11 @@ Public Class Form5
         If Str3 <> "V" Then
             Strdata = SerialPort1.ReadTo(vbCrLf)
         End If
+        ' A receiver that does not answer within ReadTimeout (2 s, from the designer) is an error.
+        If Err.Number <> 0 Then
+            MsgBox("AR8600 通信エラー" + "　　　　　　　　　　")
+            Exit Sub
+        End If
 
         ' The reply is read by fixed character positions: frequency at characters 6 to 13, step
         ' code at 19 to 24.

@@ -30,16 +30,26 @@ Public Class MainWindowTests
             End Sub)
     End Sub
 
+    ' COM2 cannot be opened. COM4 opens, but the receiver behind it is switched off and never answers.
     <Fact>
-    Sub PortThatCannotBeOpenedShowsTheErrorInEachDialog()
-        OnUiThread(
-            Sub()
-                Dim Main = MainWindow(1, 1)
-                For Each Opener In {Main.Button1, Main.Button2}
-                    Dim Message As String = Nothing
-                    Click(Opener, ("MessageBoxForm", Sub(Box) Message = MessageText(Box)))
-                    Assert.StartsWith("AR8600 通信エラー", Message)
-                Next
-            End Sub)
+    Sub PortOrReceiverThatFailsShowsTheErrorInEachDialog()
+        Dim Silent = Linked("COM4", "sleep 120")
+        Try
+            OnUiThread(
+                Sub()
+                    Dim Main = MainWindow(1, 1)
+                    For Each PortIndex In {1, 3}
+                        Main.ComboBox1.SelectedIndex = PortIndex
+                        For Each Opener In {Main.Button1, Main.Button2}
+                            Dim Message As String = Nothing
+                            Click(Opener, ("MessageBoxForm", Sub(Box) Message = MessageText(Box)))
+                            Assert.StartsWith("AR8600 通信エラー", Message)
+                        Next
+                    Next
+                End Sub)
+        Finally
+            Silent.Kill()
+            IO.File.Delete("COM4")
+        End Try
     End Sub
 End Class

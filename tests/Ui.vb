@@ -108,13 +108,18 @@ Public MustInherit Class WithReceiver
     Protected Sub New(ByVal Port As String)
         Me.Port = Port
         Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        Socat = Linked(Port, "mono Receiver.exe memory.txt")
+    End Sub
+
+    ' Runs Program behind a pseudo-terminal linked as Port, once the link is there.
+    Protected Shared Function Linked(ByVal Port As String, ByVal Program As String) As Process
         IO.File.Delete(Port)
-        Socat = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,link=" & Port & " EXEC:""mono Receiver.exe memory.txt""") With {.UseShellExecute = False})
+        Linked = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,link=" & Port & " EXEC:""" & Program & """") With {.UseShellExecute = False})
         Dim Watch = Diagnostics.Stopwatch.StartNew()
         Do Until IO.File.Exists(Port) OrElse Watch.ElapsedMilliseconds > 10000
             Threading.Thread.Sleep(20)
         Loop
-    End Sub
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Socat.Kill()
