@@ -263,6 +263,10 @@ Public Class Form4
                     End If
             End Select
         Next I
+        ' A read that failed in the last ten rows has no "MA" check after it.
+        If Err.Number <> 0 Then
+            GoTo Exit0
+        End If
         ' Fires once, about 100 ms later (the default interval), after the exchange with the
         ' receiver is finished, to send EX.
         Timer1.Enabled = True
@@ -671,6 +675,9 @@ Exit0:
                     End If
             End Select
         Next I
+        If Err.Number <> 0 Then
+            GoTo Exit0
+        End If
         ' Timer1 sends EX once the reload is complete.
         Timer1.Enabled = True
         Exit Sub
@@ -858,6 +865,9 @@ Exit0:
                     End If
             End Select
         Next I
+        If Err.Number <> 0 Then
+            GoTo Exit0
+        End If
         Timer1.Enabled = True
         Exit Sub
 Exit0:
