@@ -33,7 +33,7 @@ Public Class MainWindowTests
     ' COM2 cannot be opened. COM4 opens, but the receiver behind it is switched off and never answers.
     <Fact>
     Sub PortOrReceiverThatFailsShowsTheErrorInEachDialog()
-        Dim Silent = Linked("COM4", "sleep 120")
+        Dim Silent = Linked("COM4", "dd of=/dev/null status=none")
         Try
             OnUiThread(
                 Sub()
