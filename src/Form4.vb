@@ -144,7 +144,7 @@ Public Class Form4
         End If
 
         For I = 0 To 49
-            Dim Str0, Str1, Str2, Str3, Str4, Str5, Str6, Str7, Str8 As String
+            Dim Str0, Str1, Str2, Str3, Str4, Str5, Str6, Str7 As String
             ' Fixed fields of a reply line: channel at 4-5, "---" at 7-9 for an empty channel,
             ' pass flag at 9, frequency at 13-20, step code at 26-31. AU, MD, AT and TM are found
             ' by search.
@@ -286,7 +286,7 @@ Exit0:
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim Str0, Str1, Str2, Str3, Str4, Str5, Str6 As String
+        Dim Str0, Str2, Str3, Str4, Str5, Str6 As String
         Dim SendData As String
         On Error Resume Next
         SendData = ""
@@ -299,7 +299,6 @@ Exit0:
         Else
             SelectChannelNo = ListBox1.SelectedIndex
         End If
-        Str1 = SelectChannelNo
         'SEND DATA SET
         Str2 = ""
         Select Case ComboBox2.SelectedIndex
@@ -410,7 +409,7 @@ Exit0:
     End Sub
 
     Private Sub ListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedIndexChanged
-        Dim MemData, Str1, Str2, Str3, Str4, Str5 As String
+        Dim MemData, Str1, Str2 As String
 
         ' Fields are taken back from the displayed row by the fixed columns set when the list was
         ' filled.
