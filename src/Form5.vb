@@ -8,11 +8,11 @@ Public Class Form5
         On Error Resume Next
         Label8.Text = ""
 
-        Dim Buadrate As String
+        Dim Baudrate As String
         Dim ComNo As String
 
         ComNo = ""
-        Buadrate = ""
+        Baudrate = ""
         ' An index outside 0 to 9 leaves the port name empty. An index outside 0 to 2 leaves the
         ' baud rate empty.
         Select Case ComPortNameIndex
@@ -39,15 +39,15 @@ Public Class Form5
         End Select
         Select Case ComBaudRateIndex
             Case 0
-                Buadrate = "4800"
+                Baudrate = "4800"
             Case 1
-                Buadrate = "9600"
+                Baudrate = "9600"
             Case 2
-                Buadrate = "19200"
+                Baudrate = "19200"
         End Select
 
         SerialPort1.PortName = ComNo
-        SerialPort1.BaudRate = CInt(Buadrate)
+        SerialPort1.BaudRate = CInt(Baudrate)
 
         ' Any error left over from the port name or baud rate setup is cleared. The check below
         ' then reports only a failure of Open.
